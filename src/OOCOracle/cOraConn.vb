@@ -270,6 +270,10 @@ Public Class cOraConn
 
                     Else
                         fieldNV.Add("F_ATT_" & attName, attValue)
+                        If GeomTableFields.Contains("F_ATT_" & attName) = False Then
+                            AddField2Table(pSchema, OOCTableNames.T_Geoms, "F_ATT_" & attName, "VARCHAR(200)")
+                            GeomTableFields.Add("F_ATT_" & attName, "F_ATT_" & attName)
+                        End If
                         'value muss als lob übergeben werden(geht bei parametern für odbc?)
                         Params.Add(New TORTERIO_SpatialClasses.TORTERIOParameter("F_ATT_" & attName, attValue))
                     End If
