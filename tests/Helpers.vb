@@ -73,4 +73,9 @@ Public Module Helpers
         D.close()
     End Function
 
+    ' The first column of the query's rows, as text.
+    Public Function Column(SQL As String) As String()
+        Return Query(SQL).Rows.Cast(Of DataRow).Select(Function(R) R(0).ToString).ToArray()
+    End Function
+
 End Module

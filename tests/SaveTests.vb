@@ -7,10 +7,6 @@ Public Class SaveTests
         Return Boxes(Sub() Click(F, "cmdSaveOracle"))
     End Function
 
-    Private Shared Function Column(SQL As String) As String()
-        Return Query(SQL).Rows.Cast(Of DataRow).Select(Function(R) R(0).ToString).ToArray()
-    End Function
-
     <Fact>
     Public Sub SaveWritesTheCheckedThemesWithGeometriesAnnotationsAndTheView()
         ResetSchema()

@@ -1,10 +1,6 @@
 Imports System.Reflection
 
-Public Class StructureTests
-
-    Private Shared Function Column(SQL As String) As String()
-        Return Query(SQL).Rows.Cast(Of DataRow).Select(Function(R) R(0).ToString).ToArray()
-    End Function
+Public Class TablesTests
 
     Private Shared Function Schema(Type As String) As String()
         Return Column("SELECT TABLE_NAME FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_SCHEMA = 'TORTERIO_Test' AND TABLE_TYPE = '" & Type & "' AND TABLE_NAME <> 'USER_SDO_GEOM_METADATA' ORDER BY 1")
