@@ -29,6 +29,8 @@ Public Class SaveTests
             Next
             Assert.Equal({"1001 Grundstücke", "2001 Grenzpunkte"}, Column("SELECT F_EXT_ID || ' ' || F_NAME FROM V_GEOMS2STRUCT ORDER BY F_EXT_ID"))
             Assert.Contains("V_GEOMS2STRUCT", Column("SELECT TABLE_NAME FROM USER_SDO_GEOM_METADATA"))
+            ' the tables were made with the extents of the saved themes
+            Assert.Contains("MDSYS.SDO_DIM_ARRAY(MDSYS.SDO_DIM_ELEMENT('X', 0, 100, 0.005), MDSYS.SDO_DIM_ELEMENT('Y', 0, 50, 0.005))", Column("SELECT DIMINFO FROM USER_SDO_GEOM_METADATA WHERE TABLE_NAME = 'T_GEOMS'"))
         End Using
     End Sub
 
