@@ -5,4 +5,5 @@ cd "$(dirname "$0")/.."
 bash build.sh example/example.vbproj
 export MONO_IOMAP=all
 cd example/bin/Debug/net48
-if [ -n "${DISPLAY:-}" ]; then exec mono example.exe; else exec xvfb-run -a -s "-screen 0 1280x1024x24" mono example.exe; fi
+screen=(); [ -n "${DISPLAY:-}" ] || screen=(xvfb-run -a -s "-screen 0 1280x1024x24")
+exec "${screen[@]}" mono example.exe
