@@ -74,14 +74,14 @@ Public Class SaveTests
         File.WriteAllText(Pre, "CREATE TABLE T_LOG (F_STEP VARCHAR(20))")
         File.WriteAllText(Post, "INSERT INTO T_LOG VALUES ('post')" & vbCrLf & "INSERT INTO T_LOG SELECT 'geoms ' || count(*) FROM T_GEOMS")
         Try
-            MySettings.Default.as_PreSaveSQL = Pre
-            MySettings.Default.as_PostSaveSQL = Post
+            MySettings.Default("as_PreSaveSQL") = Pre
+            MySettings.Default("as_PostSaveSQL") = Post
             Using F As HostForm = LoggedInHost()
                 Save(F)
                 Assert.Equal({"post", "geoms 3"}, Column("SELECT F_STEP FROM T_LOG"))
                 ' missing files only add info messages
-                MySettings.Default.as_PreSaveSQL = Pre & ".missing"
-                MySettings.Default.as_PostSaveSQL = Post & ".missing"
+                MySettings.Default("as_PreSaveSQL") = Pre & ".missing"
+                MySettings.Default("as_PostSaveSQL") = Post & ".missing"
                 Dim Shown = Save(F)
                 Assert.Single(Shown)
                 Assert.Contains("erfolgreich in Oracle geschrieben", Shown(0))

@@ -1,4 +1,5 @@
 Imports Autodesk.AutoCAD.ApplicationServices
+Imports TORTERIO.OOC.My
 
 Public Class UCOracleTests
 
@@ -24,6 +25,9 @@ Public Class UCOracleTests
             Using G As HostForm = Host()
                 Assert.Equal({"dbhost", "someone", "secret"}, {"TXT_TNSName", "txtUserName", "txtPassword"}.Select(Function(N) Find(Of TextBox)(G, N).Text))
             End Using
+            ' the pre/post save SQL file names outlast the save
+            MySettings.Default.Reload()
+            Assert.Equal({"PreSaveSQL.sql", "PostSaveSQL.sql"}, {MySettings.Default.as_PreSaveSQL, MySettings.Default.as_PostSaveSQL})
         End Using
     End Sub
 

@@ -1,5 +1,5 @@
 '------------------------------------------------------------------------------
-' Die Benutzereinstellungen der Settings.settings (Anmeldung, Pre-/Post-Save-SQL-Dateien).
+' Die Einstellungen der Settings.settings: Anmeldung (Benutzer), Pre-/Post-Save-SQL-Dateien (Anwendung).
 '------------------------------------------------------------------------------
 Namespace My
 
@@ -47,26 +47,20 @@ Namespace My
             End Set
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(),
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
          Global.System.Configuration.DefaultSettingValueAttribute("PreSaveSQL.sql")>
-        Public Property as_PreSaveSQL() As String
+        Public ReadOnly Property as_PreSaveSQL() As String
             Get
                 Return CType(Me("as_PreSaveSQL"), String)
             End Get
-            Set(value As String)
-                Me("as_PreSaveSQL") = value
-            End Set
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(),
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
          Global.System.Configuration.DefaultSettingValueAttribute("PostSaveSQL.sql")>
-        Public Property as_PostSaveSQL() As String
+        Public ReadOnly Property as_PostSaveSQL() As String
             Get
                 Return CType(Me("as_PostSaveSQL"), String)
             End Get
-            Set(value As String)
-                Me("as_PostSaveSQL") = value
-            End Set
         End Property
     End Class
 
