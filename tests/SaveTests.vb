@@ -94,17 +94,27 @@ Public Class SaveTests
     End Sub
 
     <Fact>
-    Public Sub AnErrorShowsTheMessagesOfThisSave()
+    Public Sub AnErrorShowsTheMessagesOfThisSaveAndKeepsTheEarlierRowsValid()
         ResetSchema()
         Using F As HostForm = LoggedInHost()
-            Boxes(Sub() Click(F, "cmdBuildStructure"))
+            ' failed geometries: the theme's earlier annotation stays valid, no new one is written
+            Save(F)
             Dim D = Db()
+            D.RunNonQuery("ALTER TABLE T_GEOMS DROP COLUMN F_FLAECHE")
+            Save(F)
+            Assert.Equal({"99991231232359"}, Column("SELECT F_VALIDTO FROM T_ANNOTATIONS"))
+
+            ResetSchema()
+            Boxes(Sub() Click(F, "cmdBuildStructure"))
+            Save(F)
             D.RunNonQuery("ALTER TABLE T_ANNOTATIONS DROP COLUMN F_ROTATION")
             D.close()
             Dim Shown = String.Join("|", Save(F))
             Assert.Contains("Meldungen: ", Shown)
             Assert.Contains("Fehler bei schreiben der Annotation(Insert konnte nicht ausgeführt werden)", Shown)
             Assert.DoesNotContain("Metadaten in SDO_Geom_METADATA", Shown)
+            ' failed annotations: the theme's earlier geometry stays valid beside the new one
+            Assert.Equal({"2"}, Column("SELECT count(*) FROM T_GEOMS WHERE F_THEME_ID = 1 AND F_VALIDTO = '99991231232359'"))
         End Using
     End Sub
 

@@ -243,6 +243,7 @@ Public Class cOraConn
 
 
         Try
+            OOCSaveGeoms = True
             Dim GeomTableFields As Collection = GetFieldsFromTable(Me.Schema, OOCTableNames.T_Geoms)
             Dim Params As List(Of TORTERIO_SpatialClasses.TORTERIOParameter) = New List(Of TORTERIO_SpatialClasses.TORTERIOParameter)()
             Dim tGeom As TORTERIO_SpatialClasses.Geo.TORTERIOSpatialGeom
@@ -301,7 +302,7 @@ Public Class cOraConn
                 End Try
             Next
             GeomsWrote += tTheme.GeomObjects.Count
-            Return True
+            Return OOCSaveGeoms
         Catch ex As Exception
             MessageAdd("Fehler bei schreiben der Geometrien.", "OOC_Oracle-->cOraConn-->OOCSaveGeoms", ex)
             Return False
@@ -313,7 +314,7 @@ Public Class cOraConn
         MessageAdd("Start SavingAnns", "SaveAnns", Nothing, MsgTypes.Info)
 
         Try
-
+            OOCSaveAnns = True
             Dim InsertStat As String = "INSERT INTO " & OOCTableNames.T_Annotations &
                 " (" & OOCAnnFieldNames.F_ExtID & " ," & OOCAnnFieldNames.F_ThemeID & " ," & OOCAnnFieldNames.F_Geom_ID & " ," &
                     OOCAnnFieldNames.F_SDOGEOMETRY & " ," & OOCAnnFieldNames.F_Rotation & " ," & OOCAnnFieldNames.F_OffsetX & " ," &
@@ -359,7 +360,7 @@ Public Class cOraConn
 
             Next
             AnnsWrote += tTheme.AnnotationObjects.Count
-            Return True
+            Return OOCSaveAnns
         Catch ex As Exception
             MessageAdd("Fehler bei schreiben der Annotation.", "OOC_Oracle-->cOraConn-->OOCSaveGeoms", ex)
             Return False
