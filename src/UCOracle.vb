@@ -65,6 +65,16 @@ Public Class UCOracle
         End Set
     End Property
 
+    ''' <summary>The saved password, decrypted; the setting's default is not encrypted and is given as it stands.</summary>
+    Private ReadOnly Property SavedPassword As String
+        Get
+            Try
+                Return System.Text.Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(My.Settings.as_Password), Nothing, DataProtectionScope.CurrentUser))
+            Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is CryptographicException
+                Return My.Settings.as_Password
+            End Try
+        End Get
+    End Property
 
 #End Region
 
@@ -105,7 +115,8 @@ Public Class UCOracle
         ' Einstellungen speichern
         My.Settings.as_TNSName = TXT_TNSName.Text
         My.Settings.as_UserName = txtUserName.Text
-        My.Settings.as_Password = txtPassword.Text
+        ' das Passwort nur für den angemeldeten Benutzer verschlüsselt ablegen
+        My.Settings.as_Password = Convert.ToBase64String(ProtectedData.Protect(System.Text.Encoding.UTF8.GetBytes(txtPassword.Text), Nothing, DataProtectionScope.CurrentUser))
         My.Settings.Save()
     End Sub
 
@@ -113,14 +124,14 @@ Public Class UCOracle
         ' zuletzt gespeicherte Einstellungen zurückholen
         TXT_TNSName.Text = My.Settings.as_TNSName
         txtUserName.Text = My.Settings.as_UserName
-        txtPassword.Text = My.Settings.as_Password
+        txtPassword.Text = SavedPassword
     End Sub
 
     Private Sub UCOracleSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Overrides the designer defaults with the last saved login.
         TXT_TNSName.Text = My.Settings.as_TNSName
         txtUserName.Text = My.Settings.as_UserName
-        txtPassword.Text = My.Settings.as_Password
+        txtPassword.Text = SavedPassword
 
         UpdateThemeList()
     End Sub
@@ -157,7 +168,7 @@ Public Class UCOracle
 
             ' Uses the saved settings, not the text boxes, so login edits take effect only after
             ' Speichern.
-            Dim X As New cOraConn(My.Settings.as_TNSName, My.Settings.as_UserName, My.Settings.as_Password, "")
+            Dim X As New cOraConn(My.Settings.as_TNSName, My.Settings.as_UserName, SavedPassword, "")
             If chkDateFromTXT.Checked Then
                 ' After Trim, both date texts must be at least 14 characters (yyyyMMddHHmmss, e.g.
                 ' 20060228165000). Shorter input throws and ends in the Catch below.
@@ -183,7 +194,7 @@ Public Class UCOracle
     End Sub
 
     Private Sub cmdEmptyTables_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEmptyTables.Click
-        Dim X As New cOraConn(My.Settings.as_TNSName, My.Settings.as_UserName, My.Settings.as_Password, "")
+        Dim X As New cOraConn(My.Settings.as_TNSName, My.Settings.as_UserName, SavedPassword, "")
         X.EmptyTables()
     End Sub
 
@@ -226,7 +237,7 @@ Public Class UCOracle
             ' If the table is Nothing, nothing is written and no message is added here.
             Dim pOOCObjectsTree As DataTable = pOOCConfigData.getOOCConfigTable(TXT_OOCObjectsTreeToTable_QryName.Text)
             If Not pOOCObjectsTree Is Nothing Then
-                Dim X As New cOraConn(My.Settings.as_TNSName, My.Settings.as_UserName, My.Settings.as_Password, "")
+                Dim X As New cOraConn(My.Settings.as_TNSName, My.Settings.as_UserName, SavedPassword, "")
                 X.WriteStructure2Oracle(OOCOracle.M_Declarations.OOCTableNames.T_OOCStructure, pOOCObjectsTree)
             End If
         End If

@@ -28,6 +28,8 @@ Public Class UCOracleTests
             ' the pre/post save SQL file names outlast the save
             MySettings.Default.Reload()
             Assert.Equal({"PreSaveSQL.sql", "PostSaveSQL.sql"}, {MySettings.Default.as_PreSaveSQL, MySettings.Default.as_PostSaveSQL})
+            ' the password is not stored as plain text
+            Assert.NotEqual("secret", MySettings.Default.as_Password)
         End Using
     End Sub
 
