@@ -154,6 +154,9 @@ Public Class cOraConn
 
     Public Function OOCThemesSave(tThemes As TORTERIOArray, FromDate As String, ToDate As String, SetToDate As Boolean) As Boolean
         Try
+            ThemesWrote = 0
+            GeomsWrote = 0
+            AnnsWrote = 0
             If Not Connected Then Connect()
             Dim tMsg As String = ""
 
@@ -165,7 +168,7 @@ Public Class cOraConn
                 If Not CheckOOCTables(sErrTable, sErrDescr, tThemes) Then
                     MessageAdd("Error while creating OOC Tables in Oracle. User=" & pUsername & " Schema=" & pSchema & "!", "DraviLor-->cOracleDB-->OOCThemeSave")
                 Else
-
+                    OOCThemesSave = True
                     If ToDate = "" Then ToDate = "99991231232359"
                     'änderungsdatuem beim speichern aller Themen auf 98981231232359 setzen (wird beim ersetzen nicht gesetzt!)
                     If SetToDate Then ThemesChangeDateValidTo(tThemes, "98981231232359", "99991231232359")
@@ -175,6 +178,7 @@ Public Class cOraConn
 
                         If tMsg <> "" Then
                             MessageAdd("Error while saving Theme: " & tThemes(i).name & "(" & tMsg & ")", "DraviLor-->cOracleDB-->OOCThemesSave")
+                            OOCThemesSave = False
                         End If
                     Next
 
@@ -296,12 +300,12 @@ Public Class cOraConn
                 statement &= ")"
                 Try
                     db.SaveGeom(statement, Params)
+                    GeomsWrote += 1
                 Catch ex As Exception
                     OOCSaveGeoms = False
                     MessageAdd("Fehler bei schreiben der Geometrien(Insert konnte nicht ausgeführt werden) " & statement, "OOC_Oracle-->cOraConn-->OOCSaveGeoms", ex)
                 End Try
             Next
-            GeomsWrote += tTheme.GeomObjects.Count
             Return OOCSaveGeoms
         Catch ex As Exception
             MessageAdd("Fehler bei schreiben der Geometrien.", "OOC_Oracle-->cOraConn-->OOCSaveGeoms", ex)
@@ -352,6 +356,7 @@ Public Class cOraConn
 
                 Try
                     db.SaveGeom(InsertStat, annParams)
+                    AnnsWrote += 1
                 Catch ex As Exception
                     OOCSaveAnns = False
                     MessageAdd("Fehler bei schreiben der Annotation(Insert konnte nicht ausgeführt werden)", "OOC_Oracle-->cOraConn-->OOCSaveGeoms", ex)
@@ -359,7 +364,6 @@ Public Class cOraConn
 
 
             Next
-            AnnsWrote += tTheme.AnnotationObjects.Count
             Return OOCSaveAnns
         Catch ex As Exception
             MessageAdd("Fehler bei schreiben der Annotation.", "OOC_Oracle-->cOraConn-->OOCSaveGeoms", ex)
@@ -545,7 +549,7 @@ Public Class cOraConn
             End If
             If bOK Then
                 ErrTableName = OOCTableNames.T_Annotations
-                If Not CheckTable(pSchema, OOCTableNames.T_Annotations) Then bOK = CreateAnnotationTable(pSchema, OOCTableNames.T_Annotations, Extents)
+                If Not CheckTable(pSchema, OOCTableNames.T_Annotations) Then bOK = CreateAnnotationTable(pSchema, OOCTableNames.T_Annotations, OOCKernel.M_Math.GetExtentsFromThemes(tthemes))
             End If
 
             If bOK Then
