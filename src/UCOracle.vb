@@ -11,8 +11,8 @@ Public Class UCOracle
     Private pOOCConfigData As OOCConfigData
     Private isInitialized As Boolean
     ''' <summary>
-    ''' Each name is wrapped in semicolons so the Contains check at 965 matches whole layer names
-    ''' only, never part of a longer name.
+    ''' Each name is wrapped in semicolons so the Contains check in LST_DKMLayer_ItemCheck matches
+    ''' whole layer names only, never part of a longer name.
     ''' </summary>
     Const SupportedDKMImps As String = ";Grundstücksgrenzen;Hausgrenzen;Nutzungsgrenzen;"
     Private pAcadDocColl As DocumentCollection
@@ -20,7 +20,6 @@ Public Class UCOracle
     Public Function Init(ByRef AcadDocColl As DocumentCollection) As Boolean
         Init = True
         Try
-            Dim bErrorOccured As Boolean = True
             ' für anwendungsspezifische Initialisierungen, z.B. Connectionobjekt für DB-Verbindungen etc.
             pAcadDocColl = AcadDocColl
 
@@ -155,7 +154,7 @@ Public Class UCOracle
             Dim pThemesSave As New TORTERIOArray
             ' Remembers the newest critical message ID so that only messages raised during this
             ' save are shown afterwards.
-            Dim MLastID As Integer = CInt(MessagesLastID(MsgTypes.Critical))
+            Dim MLastID As Integer = MessagesLastID(MsgTypes.Critical)
             ' Each group is listed once (see UpdateThemeList), so each theme is added at most
             ' once. If pThemes is Nothing this loop throws and the Catch reports it.
             For Each L As cOOCTheme In pThemes
@@ -178,7 +177,7 @@ Public Class UCOracle
                 ' string.
                 X.OOCThemesSave(pThemesSave, Format(Now, "yyyyMMddHHmmss"), "", chk_SetToDate.Checked)
             End If
-            If MessagesErrOccured(CLng(MLastID)) = True Then MessagesShow(CLng(MLastID), MsgTypes.Info, Nothing, False, False)
+            If MessagesErrOccured(MLastID) = True Then MessagesShow(MLastID, MsgTypes.Info, Nothing, False, False)
         Catch ex As System.Exception
             MsgBox("Fehler beim speichern in Oracle" & vbCrLf & vbCrLf & ex.ToString)
         End Try
@@ -229,7 +228,7 @@ Public Class UCOracle
     End Property
 
     Private Sub CMD_OOCObjectsTreeToTable_SAVE_Click(sender As Object, e As EventArgs) Handles CMD_OOCObjectsTreeToTable_SAVE.Click
-        Dim LastMessID As Integer = CInt(TORTERIOTools.TORTERIOMessaging.MessagesLastID(TORTERIOTools.TORTERIOMessaging.MsgTypes.Critical))
+        Dim LastMessID As Integer = TORTERIOTools.TORTERIOMessaging.MessagesLastID(TORTERIOTools.TORTERIOMessaging.MsgTypes.Critical)
         If pOOCConfigData Is Nothing Then
             TORTERIOTools.TORTERIOMessaging.MessageAdd("Fehler bei Verbindung zu OOCConfigData", _
                                              "TORTERIO.OOC.UCOracle.CMD_OOCObjectsTreeToTable_SAVE_Click", Nothing, TORTERIOTools.TORTERIOMessaging.MsgTypes.Critical, False, Nothing)
@@ -242,7 +241,7 @@ Public Class UCOracle
             End If
         End If
         ' The message list is shown only when new critical messages arrived since LastMessID.
-        If LastMessID < TORTERIOTools.TORTERIOMessaging.MessagesLastID(TORTERIOTools.TORTERIOMessaging.MsgTypes.Critical) Then TORTERIOTools.TORTERIOMessaging.MessagesShow(CLng(LastMessID), TORTERIOTools.TORTERIOMessaging.MsgTypes.Critical, Nothing, False, False)
+        If LastMessID < TORTERIOTools.TORTERIOMessaging.MessagesLastID(TORTERIOTools.TORTERIOMessaging.MsgTypes.Critical) Then TORTERIOTools.TORTERIOMessaging.MessagesShow(LastMessID, TORTERIOTools.TORTERIOMessaging.MsgTypes.Critical, Nothing, False, False)
     End Sub
 
     Private Sub CMD_CheckAll_Click(sender As Object, e As EventArgs) Handles CMD_CheckAll.Click
