@@ -63,7 +63,7 @@ Public Class cOraConn
         End Get
     End Property
 
-    Public ReadOnly Property LAstErrMsg As String
+    Public ReadOnly Property LastErrMsg As String
         Get
             Return pLastErrMsg
         End Get
